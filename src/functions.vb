@@ -116,17 +116,17 @@ Module functions
         'Direct list file in directory to listbox
         For Each file_info In file_list
 
-            string_file_name = Split(file_info.ToString, ".", Compare:=CompareMethod.Binary)
+            string_file_name = Split(file_info.Name, ".", Compare:=CompareMethod.Binary)
             ' The text after the first dot is treated as the extension and compared
             ' case-insensitively; only these five are listed.
             If UCase(string_file_name(1).ToString) = "PDF" Or UCase(string_file_name(1).ToString) = "JPG" Or UCase(string_file_name(1).ToString) = "JPEG" Or UCase(string_file_name(1).ToString) = "PNG" Or UCase(string_file_name(1).ToString) = "TIFF" Then
 
-                Main_Form.lst_source_files.Items.Add(file_info)
+                Main_Form.lst_source_files.Items.Add(file_info.Name)
 
                 If UCase(string_file_name(1).ToString) = "PDF" Then
                     ' PDFs are rendered once to temp\<name>.jpg here; OCR and preview in
                     ' file_processing read that image instead of the PDF.
-                    pdf_to_image(file_info.ToString, string_file_name(0).ToString)
+                    pdf_to_image(file_info.Name, string_file_name(0).ToString)
                 End If
 
                 'progress bar
@@ -667,11 +667,11 @@ save_to_path2:
         Dim language_file As FileInfo
 
         For Each language_file In list_dir_tesdata
-            If Not InStr(language_file.ToString, ".traineddata") = 0 Then
+            If Not InStr(language_file.Name, ".traineddata") = 0 Then
 
                 ' InStr is one-based, so subtracting one gives the code length: "ces.traineddata"
                 ' yields Substring(0, 3) = "ces".
-                Dim language_config As String = language_file.ToString.Substring(0, InStr(language_file.ToString, ".traineddata") - 1)
+                Dim language_config As String = language_file.Name.Substring(0, InStr(language_file.Name, ".traineddata") - 1)
                 ' Codes without a mapping appear unchanged in both boxes.
                 Main_Form.cb_default_language.Items.Add(tesseract_language(language_config))
                 Main_Form.cb_selected_language.Items.Add(tesseract_language(language_config))
