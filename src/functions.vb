@@ -224,16 +224,10 @@ Module functions
                 index_file_saved_to = -1
                 Main_Form.Cursor = Cursors.WaitCursor
 
+                ' The previous file's preview load is handled first; selecting the file sets its preview.
+                Application.DoEvents()
                 Main_Form.lst_source_files.SelectedIndex = index
                 Dim split_join_2 As String() = Split(Main_Form.lst_source_files.Items(index).ToString, ".", Compare:=CompareMethod.Binary)
-
-                If UCase(split_join_2(1).ToString) = "PDF" Then
-                    Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0).ToString & ".jpg"
-                Else
-                    Main_Form.pcx_preview.ImageLocation = Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString
-                End If
-                Main_Form.pcx_preview.SizeMode = PictureBoxSizeMode.StretchImage
-
 
                 ' Tesseract's install folder comes from the 32-bit registry view; tesseract.exe
                 ' and tessdata are expected directly under it.
@@ -304,7 +298,6 @@ Module functions
                 'FROM DATA GRID VIEW IDENTIFY
                 If Not index_file_saved_to = -1 Then
 save_to_path:
-                    problem_file = "NO"
                     ' Cell 1 holds the prefix that comes before the value. "prefix[ENTER]" takes
                     ' the whole next line, "prefix[/]n" picks a later occurrence, and plain text
                     ' takes the rest of the same line.

@@ -33,4 +33,49 @@ Public Class JobTests
         Assert.True(File.Exists(Path.Combine(Application.StartupPath, "temp", "doc.jpg")))
     End Sub
 
+    <Fact>
+    Public Sub ProcessAllCopiesEachIdentifiedFileAsPrefixAndValue()
+        Dim source = NewSource()
+        MakeImage(Path.Combine(source, "faktura1.png"), "FAKTURA", "Cislo faktury: 2024 001")
+        MakePdf(Path.Combine(source, "faktura2.pdf"), "FAKTURA", "Cislo faktury: 2024 002")
+        MakeImage(Path.Combine(source, "objednavka.jpg"), "OBJEDNAVKA", "Objednavka c. 777")
+        MakeImage(Path.Combine(source, "dopis.png"), "DOPIS", "Dobry den")
+        Dim invoices = NewTarget("inv"), orders = NewTarget("ord")
+        Dim form = OpenMainForm(messages, source & "#Anglicky#ANO##0", "FAKTURA#Cislo faktury:#" & invoices & "#FA_", "OBJEDNAVKA#Objednavka c.#" & orders & "#OBJ_")
+
+        Assert.Equal({"Některé dokumenty nebyly identifikovány", "Zpracování souborů bylo dokončeno"}, Click(form.btn_folder_scan))
+        Assert.Equal({"FA_2024001.png", "FA_2024002.pdf"}, Names(invoices))
+        Assert.Equal({"OBJ_777.jpg"}, Names(orders))
+        Assert.Equal(4, Names(source).Length)
+    End Sub
+
+    <Fact>
+    Public Sub ProcessSelectedCopiesItOrSaysItWasNotIdentified()
+        Dim source = NewSource()
+        MakeImage(Path.Combine(source, "objednavka.jpg"), "OBJEDNAVKA", "Objednavka c. 777")
+        MakeImage(Path.Combine(source, "dopis.png"), "DOPIS", "Dobry den")
+        Dim orders = NewTarget("ord")
+        Dim form = OpenMainForm(messages, source & "#Anglicky#ANO##0", "OBJEDNAVKA#Objednavka c.#" & orders & "#OBJ_")
+
+        SelectFile(form, "objednavka.jpg")
+        Assert.Equal({"Zpracování souborů bylo dokončeno"}, Click(form.btn_process_selected_file))
+        Assert.Equal({"OBJ_777.jpg"}, Names(orders))
+
+        SelectFile(form, "dopis.png")
+        Assert.Equal({"Dokument nebyl identifikován", "Zpracování souborů bylo dokončeno"}, Click(form.btn_process_selected_file))
+        Assert.Equal({"OBJ_777.jpg"}, Names(orders))
+    End Sub
+
+    <Fact>
+    Public Sub OcrSelectedLeavesItsTextInTheChosenLanguage()
+        Dim source = NewSource()
+        MakeImage(Path.Combine(source, "dopis.png"), "Číslo účtu: 42")
+        Dim form = OpenMainForm(messages, source & "#Česky#ANO##0")
+        Dim text = Path.Combine(Application.StartupPath, "temp.txt")
+        File.Delete(text)
+
+        Click(form.btn_ocr_selected_file)
+        Assert.Contains("Číslo účtu: 42", File.ReadAllText(text))
+    End Sub
+
 End Class
