@@ -34,6 +34,51 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub SaveSettingsWritesThemAndLoadBringsThemBack()
+        Dim source = NewSource()
+        Dim form = OpenMainForm(messages, source & "#Anglicky#ANO##0")
+        form.cb_default_language.SelectedItem = "Česky"
+        form.cb_without_space.SelectedItem = "NE"
+        form.txt_change_word.Text = "O0,l1"
+        form.cb_delete_transfered_files.Checked = True
+        form.dg_file_types.Rows.Add("FAKTURA", "Cislo:[ENTER]", "/inv", "FA_")
+        form.dg_file_types.Rows.Add("", "Nic:", "/nic", "N_")
+        form.dg_file_types.Rows.Add("OBJEDNAVKA", "c.[/]1", "/ord", "OBJ_")
+        form.tab_control.SelectedIndex = 1
+
+        Assert.Equal({"Uložení proběhlo úspěšně"}, Click(form.btn_save_settings))
+        Dim saved = {source & "#Česky#NE#O0,l1#1", "FAKTURA#Cislo:[ENTER]#/inv#FA_", "OBJEDNAVKA#c.[/]1#/ord#OBJ_"}
+        Assert.Equal(saved, File.ReadAllLines(Path.Combine(Application.StartupPath, "config.ini")))
+
+        form.txt_source_folder.Text = ""
+        form.cb_default_language.SelectedItem = "Anglicky"
+        form.cb_without_space.SelectedItem = "ANO"
+        form.txt_change_word.Text = ""
+        form.cb_delete_transfered_files.Checked = False
+        Assert.True(functions.fn_load_setting())
+        Dim rows = form.dg_file_types.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+        Dim loaded = form.txt_source_folder.Text & "#" & form.cb_default_language.SelectedItem & "#" & form.cb_without_space.SelectedItem & "#" & form.txt_change_word.Text & "#" & If(form.cb_delete_transfered_files.Checked, "1", "0")
+        Assert.Equal(saved, {loaded}.Concat(rows.Select(Function(r) String.Join("#", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value)))))
+    End Sub
+
+    <Fact>
+    Public Sub PreviewFollowsTheSelectionAndRefreshRelists()
+        Dim source = NewSource()
+        MakeImage(Path.Combine(source, "scan.png"), "FAKTURA")
+        MakePdf(Path.Combine(source, "doc.pdf"), "FAKTURA")
+        Dim form = OpenMainForm(messages, source & "#Anglicky#ANO##0")
+
+        SelectFile(form, "doc.pdf")
+        Assert.Equal(Application.StartupPath & "\temp\doc.jpg", form.pcx_preview.ImageLocation)
+        SelectFile(form, "scan.png")
+        Assert.Equal(source & "\scan.png", form.pcx_preview.ImageLocation)
+
+        MakeImage(Path.Combine(source, "late.jpg"), "FAKTURA")
+        Click(form.btn_refresh_source)
+        Assert.Equal({"doc.pdf", "late.jpg", "scan.png"}, form.lst_source_files.Items.Cast(Of String).OrderBy(Function(n) n, StringComparer.Ordinal))
+    End Sub
+
+    <Fact>
     Public Sub ProcessAllCopiesEachIdentifiedFileAsPrefixAndValue()
         Dim source = NewSource()
         MakeImage(Path.Combine(source, "faktura1.png"), "FAKTURA", "Cislo faktury: 2024 001")
