@@ -55,6 +55,8 @@ Public Class Main_Form
         Try
             check_languages()
             If (fn_load_setting() = True) Then
+                ' The reloaded rows leave the grid's open editing box empty; it takes the cell's value again.
+                dg_file_types.RefreshEdit()
                 list_directory()
             End If
         Catch ex As Exception

@@ -62,6 +62,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub SavingTwiceWhileTheGridIsInEditKeepsEveryType()
+        Dim source = NewSource()
+        Dim config = {source & "#Anglicky#ANO##0", "FAKTURA#Cislo faktury:#/inv#INV_", "OBJEDNAVKA#Cislo objednavky:[ENTER]#/ord#OBJ_"}
+        Dim form = OpenMainForm(messages, config)
+        form.tab_control.SelectedIndex = 1
+        form.Activate()
+        form.dg_file_types.Focus()
+        Settle()
+        Assert.True(form.dg_file_types.IsCurrentCellInEditMode)
+
+        Click(form.btn_save_settings)
+        Click(form.btn_save_settings)
+        form.txt_change_word.Focus()
+        Settle()
+        Assert.Equal("FAKTURA", form.dg_file_types.Rows(0).Cells(0).Value)
+        Assert.Equal(config, File.ReadAllLines(Path.Combine(Application.StartupPath, "config.ini")))
+    End Sub
+
+    <Fact>
     Public Sub PreviewFollowsTheSelectionAndRefreshRelists()
         Dim source = NewSource()
         MakeImage(Path.Combine(source, "scan.png"), "FAKTURA")
