@@ -75,13 +75,13 @@ Public Class Main_Form
         End If
 
         'Separate type and file name
-        arr_file_s = Split(lst_source_files.SelectedItem.ToString(), ".")
+        arr_file_s = fn_split_file_name(lst_source_files.SelectedItem.ToString())
 
 
         '---------------SETTING DIRECTORY/PATH $ PICTURE----------------------
         If UCase(arr_file_s(1).ToString()) = "PDF" Then  '    'If convered from PDF 
 
-            ' The type is the text after the first dot. A PDF is previewed through its JPG in the
+            ' The type is the text after the last dot. A PDF is previewed through its JPG in the
             ' temp folder, e.g. "scan.pdf" shows temp\scan.jpg.
             pcx_preview.ImageLocation = Application.StartupPath + "\temp\" + arr_file_s(0).ToString + ".jpg"
         Else
@@ -113,7 +113,7 @@ Public Class Main_Form
 
     Private Sub btn_process_selected_file_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_process_selected_file.Click
         Try
-            If lst_source_files.SelectedIndex.ToString() <> "" Then
+            If lst_source_files.SelectedIndex <> -1 Then
                 file_processing("ONE")
             End If
         Catch ex As Exception
@@ -131,7 +131,7 @@ Public Class Main_Form
     ''' </summary>
     Private Sub btn_ocr_selected_file_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ocr_selected_file.Click
         Try
-            If lst_source_files.SelectedIndex.ToString() <> "" Then
+            If lst_source_files.SelectedIndex <> -1 Then
                 file_processing("OCR")
             End If
         Catch ex As Exception

@@ -116,8 +116,8 @@ Module functions
         'Direct list file in directory to listbox
         For Each file_info In file_list
 
-            string_file_name = Split(file_info.Name, ".", Compare:=CompareMethod.Binary)
-            ' The text after the first dot is treated as the extension and compared
+            string_file_name = fn_split_file_name(file_info.Name)
+            ' The text after the last dot is treated as the extension and compared
             ' case-insensitively; only these five are listed.
             If UCase(string_file_name(1).ToString) = "PDF" Or UCase(string_file_name(1).ToString) = "JPG" Or UCase(string_file_name(1).ToString) = "JPEG" Or UCase(string_file_name(1).ToString) = "PNG" Or UCase(string_file_name(1).ToString) = "TIFF" Then
 
@@ -169,6 +169,12 @@ Module functions
         End If
         IO.File.Copy(file1, file2, True)
         fn_copy_file = True
+    End Function
+    ''' <summary>
+    ''' Split file name to name and type at its last dot; a name without a dot has an empty type
+    ''' </summary>
+    Function fn_split_file_name(ByVal file As String) As String()
+        Return {Path.GetFileNameWithoutExtension(file), Mid(Path.GetExtension(file), 2)}
     End Function
     ''' <summary>
     ''' Check if file exists
@@ -227,7 +233,7 @@ Module functions
                 ' The previous file's preview load is handled first; selecting the file sets its preview.
                 Application.DoEvents()
                 Main_Form.lst_source_files.SelectedIndex = index
-                Dim split_join_2 As String() = Split(Main_Form.lst_source_files.Items(index).ToString, ".", Compare:=CompareMethod.Binary)
+                Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
 
                 ' Tesseract's install folder comes from the 32-bit registry view; tesseract.exe
                 ' and tessdata are expected directly under it.
@@ -255,7 +261,7 @@ Module functions
                 Dim start_info = New ProcessStartInfo
                 start_info.FileName = reg_id + "\tesseract.exe"
                 start_info.WindowStyle = ProcessWindowStyle.Hidden
-                split_join_2 = Split(Main_Form.lst_source_files.Items(index).ToString, ".", Compare:=CompareMethod.Binary)
+                split_join_2 = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
                 If UCase(split_join_2(1).ToString) = "PDF" Then
                     ' Tesseract adds ".txt" to the output base, so "<startup>\temp" produces
                     ' "<startup>\temp.txt", the file read below. It is a file beside the temp
@@ -266,6 +272,8 @@ Module functions
                 End If
                 start_info.UseShellExecute = True
 
+                ' Emptied first, so an OCR that fails leaves no text instead of the previous file's.
+                IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
                 Dim ocr_proces = Process.Start(start_info)
                 ' Blocking here ensures temp.txt is fully written before it is scanned; the form
                 ' does not respond meanwhile.
@@ -346,8 +354,8 @@ save_to_path:
                         If find_end = "YES" Then
                             If find_end_with_enter = "YES" Then
                                 ' With [ENTER] the value is the whole next line, and that line is
-                                ' consumed from the reader.
-                                string_temp = re.ReadLine()
+                                ' consumed from the reader; after the last line the value is empty.
+                                string_temp = If(re.ReadLine(), "")
                                 ' "ANO" removes every space from the value, not just those at the
                                 ' ends.
                                 If Main_Form.cb_without_space.SelectedItem = "ANO" Then
@@ -385,7 +393,7 @@ save_to_path:
                             ' cleaned value and the source extension. Folder "Inv", prefix "INV_",
                             ' value "123" and "pdf" give "Inv\INV_123.pdf". An existing file with
                             ' that name is overwritten.
-                            Dim file_type As String() = Split(Main_Form.lst_source_files.Items(index).ToString, ".", Compare:=CompareMethod.Binary)
+                            Dim file_type As String() = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
                             'MOVE FILE
                             fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_type(1))
 
@@ -419,7 +427,7 @@ save_to_path:
         If ocr_type = "ONE" Then
             Main_Form.Cursor = Cursors.WaitCursor
 
-            Dim split_join_2 As String() = Split(Main_Form.lst_source_files.SelectedItem.ToString, ".", Compare:=CompareMethod.Binary)
+            Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
             If UCase(split_join_2(1).ToString) = "PDF" Then
                 Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0).ToString & ".jpg"
             Else
@@ -434,7 +442,7 @@ save_to_path:
             Dim start_info = New ProcessStartInfo
             start_info.FileName = reg_id + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            split_join_2 = Split(Main_Form.lst_source_files.SelectedItem.ToString, ".", Compare:=CompareMethod.Binary)
+            split_join_2 = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
             If UCase(split_join_2(1).ToString) = "PDF" Then
                 start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0).ToString.ToString & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
@@ -442,6 +450,7 @@ save_to_path:
             End If
             start_info.UseShellExecute = True
 
+            IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
             Dim ocr_proces = Process.Start(start_info)
 
             ocr_proces.WaitForExit()
@@ -505,7 +514,7 @@ save_to_path2:
 
                     If find_end = "YES" Then
                         If find_end_with_enter = "YES" Then
-                            string_temp = re.ReadLine()
+                            string_temp = If(re.ReadLine(), "")
                             If Main_Form.cb_without_space.SelectedItem = "ANO" Then
                                 string_temp = string_temp.Replace(" ", "")
                             End If
@@ -528,7 +537,7 @@ save_to_path2:
                             Next
                         End If
 
-                        Dim file_type As String() = Split(Main_Form.lst_source_files.SelectedItem.ToString, ".", Compare:=CompareMethod.Binary)
+                        Dim file_type As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
                         'MOVE FILE
                         fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_type(1))
                         'IF SELECTED DELETE FILE IF IS IDENTIFIED
@@ -554,7 +563,7 @@ save_to_path2:
         If ocr_type = "OCR" Then
             Main_Form.Cursor = Cursors.WaitCursor
 
-            Dim split_join_2 As String() = Split(Main_Form.lst_source_files.SelectedItem.ToString, ".", Compare:=CompareMethod.Binary)
+            Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
             If UCase(split_join_2(1).ToString) = "PDF" Then
                 Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0).ToString & ".jpg"
             Else
@@ -571,13 +580,14 @@ save_to_path2:
             Dim start_info = New ProcessStartInfo
             start_info.FileName = reg_id + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            split_join_2 = Split(Main_Form.lst_source_files.SelectedItem.ToString, ".", Compare:=CompareMethod.Binary)
+            split_join_2 = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
             If UCase(split_join_2(1).ToString) = "PDF" Then
                 start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0).ToString.ToString & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
                 start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             End If
             start_info.UseShellExecute = True
+            IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
             Dim ocr_proces = Process.Start(start_info)
 
             ocr_proces.WaitForExit()
@@ -723,7 +733,7 @@ save_to_path2:
         info_ser.FileName = reg_id.Replace("gsdll32.dll", "") + "gswin32c.exe"
         info_ser.WindowStyle = ProcessWindowStyle.Hidden
         ' Pages are rendered as JPEG at 250 dpi and quality 100 into temp\<name>.jpg, where name
-        ' is the file name before its first dot. file_processing builds the same path from the
+        ' is the file name before its last dot. file_processing builds the same path from the
         ' list entry.
         info_ser.Arguments = " -dNOPAUSE -sDEVICE=jpeg -sOutputFile=""" & Application.StartupPath & "\temp\" & name & ".jpg"" -dJPEGQ=100 -r250 -q " & """" & Main_Form.txt_source_folder.Text & "\" & file & """ -c quit"
         info_ser.UseShellExecute = True

@@ -84,24 +84,25 @@ Public Class JobTests
     Public Sub PreviewFollowsTheSelectionAndRefreshRelists()
         Dim source = NewSource()
         MakeImage(Path.Combine(source, "scan.png"), "FAKTURA")
-        MakePdf(Path.Combine(source, "doc.pdf"), "FAKTURA")
+        MakePdf(Path.Combine(source, "doc.v2.pdf"), "FAKTURA")
         Dim form = OpenMainForm(messages, source & "#Anglicky#ANO##0")
 
-        SelectFile(form, "doc.pdf")
-        Assert.Equal(Application.StartupPath & "\temp\doc.jpg", form.pcx_preview.ImageLocation)
+        SelectFile(form, "doc.v2.pdf")
+        Assert.Equal(Application.StartupPath & "\temp\doc.v2.jpg", form.pcx_preview.ImageLocation)
         SelectFile(form, "scan.png")
         Assert.Equal(source & "\scan.png", form.pcx_preview.ImageLocation)
 
         MakeImage(Path.Combine(source, "late.jpg"), "FAKTURA")
+        File.WriteAllText(Path.Combine(source, "README"), "FAKTURA")
         Click(form.btn_refresh_source)
-        Assert.Equal({"doc.pdf", "late.jpg", "scan.png"}, form.lst_source_files.Items.Cast(Of String).OrderBy(Function(n) n, StringComparer.Ordinal))
+        Assert.Equal({"doc.v2.pdf", "late.jpg", "scan.png"}, form.lst_source_files.Items.Cast(Of String).OrderBy(Function(n) n, StringComparer.Ordinal))
     End Sub
 
     <Fact>
     Public Sub ProcessAllCopiesEachIdentifiedFileAsPrefixAndValue()
         Dim source = NewSource()
         MakeImage(Path.Combine(source, "faktura1.png"), "FAKTURA", "Cislo faktury: 2024 001")
-        MakePdf(Path.Combine(source, "faktura2.pdf"), "FAKTURA", "Cislo faktury: 2024 002")
+        MakePdf(Path.Combine(source, "faktura.2.pdf"), "FAKTURA", "Cislo faktury: 2024 002")
         MakeImage(Path.Combine(source, "objednavka.jpg"), "OBJEDNAVKA", "Objednavka c. 777")
         MakeImage(Path.Combine(source, "dopis.png"), "DOPIS", "Dobry den")
         Dim invoices = NewTarget("inv"), orders = NewTarget("ord")
@@ -125,6 +126,14 @@ Public Class JobTests
         Assert.Equal({"Zpracování souborů bylo dokončeno"}, Click(form.btn_process_selected_file))
         Assert.Equal({"OBJ_777.jpg"}, Names(orders))
 
+        ' Tesseract has no data for this language, so its OCR fails before it writes any text.
+        form.cb_selected_language.Items.Add("slk")
+        form.cb_selected_language.SelectedItem = "slk"
+        SelectFile(form, "dopis.png")
+        Assert.Equal({"Dokument nebyl identifikován", "Zpracování souborů bylo dokončeno"}, Click(form.btn_process_selected_file))
+        Assert.Equal({"OBJ_777.jpg"}, Names(orders))
+
+        form.cb_selected_language.SelectedItem = "Anglicky"
         SelectFile(form, "dopis.png")
         Assert.Equal({"Dokument nebyl identifikován", "Zpracování souborů bylo dokončeno"}, Click(form.btn_process_selected_file))
         Assert.Equal({"OBJ_777.jpg"}, Names(orders))
@@ -140,6 +149,11 @@ Public Class JobTests
 
         Click(form.btn_ocr_selected_file)
         Assert.Contains("Číslo účtu: 42", File.ReadAllText(text))
+
+        form.cb_selected_language.Items.Add("slk")
+        form.cb_selected_language.SelectedItem = "slk"
+        Click(form.btn_ocr_selected_file)
+        Assert.Equal("", File.ReadAllText(text))
     End Sub
 
 End Class
