@@ -1,7 +1,7 @@
 Public Class Main_Form
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Main_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor = Cursors.WaitCursor
 
         'Form setting
@@ -140,9 +140,9 @@ Public Class Main_Form
     End Sub
 
     ''' <summary>
-    ''' Bound to CellValueChanged, so every edited row gets tinted.
+    ''' Every edited row gets tinted.
     ''' </summary>
-    Private Sub dg_file_types_SelectionChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg_file_types.CellValueChanged
+    Private Sub dg_file_types_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg_file_types.CellValueChanged
         Try
             dg_file_types.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.Aquamarine
         Catch ex As Exception
