@@ -79,11 +79,11 @@ Public Class Main_Form
 
 
         '---------------SETTING DIRECTORY/PATH $ PICTURE----------------------
-        If UCase(arr_file_s(1).ToString()) = "PDF" Then  '    'If convered from PDF 
+        If UCase(arr_file_s(1)) = "PDF" Then  '    'If convered from PDF 
 
             ' The type is the text after the last dot. A PDF is previewed through its JPG in the
             ' temp folder, e.g. "scan.pdf" shows temp\scan.jpg.
-            pcx_preview.ImageLocation = Application.StartupPath + "\temp\" + arr_file_s(0).ToString + ".jpg"
+            pcx_preview.ImageLocation = Application.StartupPath + "\temp\" + arr_file_s(0) + ".jpg"
         Else
             pcx_preview.ImageLocation = txt_source_folder.Text + "\" + lst_source_files.SelectedItem.ToString()
         End If
@@ -154,7 +154,7 @@ Public Class Main_Form
         FolderBrowserDialog1.Description = "Vyberte Zdrojovou Složku"
         Try
             If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
-                txt_source_folder.Text = FolderBrowserDialog1.SelectedPath.ToString()
+                txt_source_folder.Text = FolderBrowserDialog1.SelectedPath
             End If
         Catch ex As Exception
         End Try
@@ -171,7 +171,7 @@ Public Class Main_Form
 
             Try
                 If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
-                    dg_file_types.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = FolderBrowserDialog1.SelectedPath.ToString()
+                    dg_file_types.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = FolderBrowserDialog1.SelectedPath
                 End If
             Catch ex As Exception
             End Try

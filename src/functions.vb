@@ -67,7 +67,7 @@ Module functions
                 ' index counts every line read, blank ones included, so the settings line must be
                 ' the very first line of the file. Every later non-empty line is a file type row.
                 If index = 0 Then
-                    Main_Form.txt_source_folder.Text = string_temp_array(0).ToString
+                    Main_Form.txt_source_folder.Text = string_temp_array(0)
                     ' The language is stored and selected by its display name; tesseract_language
                     ' turns it back into a code when Tesseract is called.
                     Main_Form.cb_default_language.SelectedItem = string_temp_array(1)
@@ -112,21 +112,20 @@ Module functions
 
         Dim file_info As FileInfo
         Dim string_file_name() As String
-        Dim index_progress As Integer = -1
         'Direct list file in directory to listbox
         For Each file_info In file_list
 
             string_file_name = fn_split_file_name(file_info.Name)
             ' The text after the last dot is treated as the extension and compared
             ' case-insensitively; only these five are listed.
-            If UCase(string_file_name(1).ToString) = "PDF" Or UCase(string_file_name(1).ToString) = "JPG" Or UCase(string_file_name(1).ToString) = "JPEG" Or UCase(string_file_name(1).ToString) = "PNG" Or UCase(string_file_name(1).ToString) = "TIFF" Then
+            If UCase(string_file_name(1)) = "PDF" Or UCase(string_file_name(1)) = "JPG" Or UCase(string_file_name(1)) = "JPEG" Or UCase(string_file_name(1)) = "PNG" Or UCase(string_file_name(1)) = "TIFF" Then
 
                 Main_Form.lst_source_files.Items.Add(file_info.Name)
 
-                If UCase(string_file_name(1).ToString) = "PDF" Then
+                If UCase(string_file_name(1)) = "PDF" Then
                     ' PDFs are rendered once to temp\<name>.jpg here; OCR and preview in
                     ' file_processing read that image instead of the PDF.
-                    pdf_to_image(file_info.Name, string_file_name(0).ToString)
+                    pdf_to_image(file_info.Name, string_file_name(0))
                 End If
 
                 'progress bar
@@ -239,7 +238,6 @@ Module functions
                 ' and tessdata are expected directly under it.
                 Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
-                Dim dir_tessdata As New DirectoryInfo(reg_id + "\tessdata")
 
                 'Progress bar
                 Try
@@ -261,12 +259,11 @@ Module functions
                 Dim start_info = New ProcessStartInfo
                 start_info.FileName = reg_id + "\tesseract.exe"
                 start_info.WindowStyle = ProcessWindowStyle.Hidden
-                split_join_2 = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
-                If UCase(split_join_2(1).ToString) = "PDF" Then
+                If UCase(split_join_2(1)) = "PDF" Then
                     ' Tesseract adds ".txt" to the output base, so "<startup>\temp" produces
                     ' "<startup>\temp.txt", the file read below. It is a file beside the temp
                     ' folder, not inside it.
-                    start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0).ToString.ToString & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+                    start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
                 Else
                     start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
                 End If
@@ -366,7 +363,7 @@ save_to_path:
                                 ' and the next one, or the end of the line. For "No. 123" and
                                 ' prefix "No." this is " 123", which becomes "123" when spaces are
                                 ' removed.
-                                Dim split_join As String() = Split(string_temp, find_end_text.ToString, Compare:=CompareMethod.Binary)
+                                Dim split_join As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
                                 string_temp = split_join(1)
 
                                 If Main_Form.cb_without_space.SelectedItem = "ANO" Then
@@ -428,8 +425,8 @@ save_to_path:
             Main_Form.Cursor = Cursors.WaitCursor
 
             Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1).ToString) = "PDF" Then
-                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0).ToString & ".jpg"
+            If UCase(split_join_2(1)) = "PDF" Then
+                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"
             Else
                 Main_Form.pcx_preview.ImageLocation = Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString
             End If
@@ -437,14 +434,12 @@ save_to_path:
 
             Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
-            Dim dir_tessdata As New DirectoryInfo(reg_id + "\tessdata")
             'AND PROCESSING FROM PHASE READING TEXT
             Dim start_info = New ProcessStartInfo
             start_info.FileName = reg_id + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            split_join_2 = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1).ToString) = "PDF" Then
-                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0).ToString.ToString & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+            If UCase(split_join_2(1)) = "PDF" Then
+                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
                 start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             End If
@@ -519,7 +514,7 @@ save_to_path2:
                                 string_temp = string_temp.Replace(" ", "")
                             End If
                         Else
-                            Dim split_join As String() = Split(string_temp, find_end_text.ToString, Compare:=CompareMethod.Binary)
+                            Dim split_join As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
                             string_temp = split_join(1)
                             If Main_Form.cb_without_space.SelectedItem = "ANO" Then
                                 string_temp = string_temp.Replace(" ", "")
@@ -564,8 +559,8 @@ save_to_path2:
             Main_Form.Cursor = Cursors.WaitCursor
 
             Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1).ToString) = "PDF" Then
-                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0).ToString & ".jpg"
+            If UCase(split_join_2(1)) = "PDF" Then
+                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"
             Else
                 Main_Form.pcx_preview.ImageLocation = Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString
             End If
@@ -574,15 +569,13 @@ save_to_path2:
 
             Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
-            Dim dir_tessdata As New DirectoryInfo(reg_id + "\tessdata")
             'ONLY OCR FOR VIEWING TEXT
 
             Dim start_info = New ProcessStartInfo
             start_info.FileName = reg_id + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            split_join_2 = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1).ToString) = "PDF" Then
-                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0).ToString.ToString & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+            If UCase(split_join_2(1)) = "PDF" Then
+                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
                 start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             End If
