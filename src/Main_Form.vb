@@ -66,7 +66,7 @@ Public Class Main_Form
 
     Private Sub lst_source_files_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lst_source_files.SelectedIndexChanged
 
-        Dim arr_file_s() As String
+        Dim file_name_parts() As String
 
         ' Clearing the list raises this event with no item selected, so an empty selection must
         ' simply return.
@@ -75,15 +75,15 @@ Public Class Main_Form
         End If
 
         'Separate type and file name
-        arr_file_s = fn_split_file_name(lst_source_files.SelectedItem.ToString())
+        file_name_parts = fn_split_file_name(lst_source_files.SelectedItem.ToString())
 
 
         '---------------SETTING DIRECTORY/PATH $ PICTURE----------------------
-        If UCase(arr_file_s(1)) = "PDF" Then  '    'If convered from PDF 
+        If UCase(file_name_parts(1)) = "PDF" Then  '    'If convered from PDF 
 
             ' The type is the text after the last dot. A PDF is previewed through its JPG in the
             ' temp folder, e.g. "scan.pdf" shows temp\scan.jpg.
-            pcx_preview.ImageLocation = Application.StartupPath + "\temp\" + arr_file_s(0) + ".jpg"
+            pcx_preview.ImageLocation = Application.StartupPath + "\temp\" + file_name_parts(0) + ".jpg"
         Else
             pcx_preview.ImageLocation = txt_source_folder.Text + "\" + lst_source_files.SelectedItem.ToString()
         End If
@@ -96,17 +96,17 @@ Public Class Main_Form
     Private Sub pcx_preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcx_preview.Click
         'Show picture specific for system 
         Try
-            Dim Process As System.Diagnostics.Process
-            Dim SInfo As New System.Diagnostics.ProcessStartInfo
+            Dim viewer_process As System.Diagnostics.Process
+            Dim start_info As New System.Diagnostics.ProcessStartInfo
             ' Opens the source file itself rather than the temp JPG, so a PDF opens in its own
             ' viewer.
-            SInfo.FileName = txt_source_folder.Text + "\" + lst_source_files.SelectedItem.ToString()
-            SInfo.WindowStyle = ProcessWindowStyle.Normal
-            SInfo.UseShellExecute = True
-            Process = System.Diagnostics.Process.Start(SInfo)
+            start_info.FileName = txt_source_folder.Text + "\" + lst_source_files.SelectedItem.ToString()
+            start_info.WindowStyle = ProcessWindowStyle.Normal
+            start_info.UseShellExecute = True
+            viewer_process = System.Diagnostics.Process.Start(start_info)
             ' Blocks the form until the viewer exits. Process.Start returns Nothing when an
             ' already running program takes the file; the resulting exception is swallowed.
-            Process.WaitForExit()
+            viewer_process.WaitForExit()
         Catch ex As Exception
         End Try
     End Sub

@@ -111,21 +111,21 @@ Module functions
         file_list = dir_file_list.GetFiles()
 
         Dim file_info As FileInfo
-        Dim string_file_name() As String
+        Dim file_name_parts() As String
         'Direct list file in directory to listbox
         For Each file_info In file_list
 
-            string_file_name = fn_split_file_name(file_info.Name)
+            file_name_parts = fn_split_file_name(file_info.Name)
             ' The text after the last dot is treated as the extension and compared
             ' case-insensitively; only these five are listed.
-            If UCase(string_file_name(1)) = "PDF" Or UCase(string_file_name(1)) = "JPG" Or UCase(string_file_name(1)) = "JPEG" Or UCase(string_file_name(1)) = "PNG" Or UCase(string_file_name(1)) = "TIFF" Then
+            If UCase(file_name_parts(1)) = "PDF" Or UCase(file_name_parts(1)) = "JPG" Or UCase(file_name_parts(1)) = "JPEG" Or UCase(file_name_parts(1)) = "PNG" Or UCase(file_name_parts(1)) = "TIFF" Then
 
                 Main_Form.lst_source_files.Items.Add(file_info.Name)
 
-                If UCase(string_file_name(1)) = "PDF" Then
+                If UCase(file_name_parts(1)) = "PDF" Then
                     ' PDFs are rendered once to temp\<name>.jpg here; OCR and preview in
                     ' file_processing read that image instead of the PDF.
-                    pdf_to_image(file_info.Name, string_file_name(0))
+                    pdf_to_image(file_info.Name, file_name_parts(0))
                 End If
 
                 'progress bar
@@ -232,11 +232,11 @@ Module functions
                 ' The previous file's preview load is handled first; selecting the file sets its preview.
                 Application.DoEvents()
                 Main_Form.lst_source_files.SelectedIndex = index
-                Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
+                Dim file_name_parts As String() = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
 
                 ' Tesseract's install folder comes from the 32-bit registry view; tesseract.exe
                 ' and tessdata are expected directly under it.
-                Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
+                Dim tesseract_path As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
 
                 'Progress bar
@@ -257,13 +257,13 @@ Module functions
 
                 'OCR FILE TO TEMP AND PROCESSING FROM PHASE READING TEXT
                 Dim start_info = New ProcessStartInfo
-                start_info.FileName = reg_id + "\tesseract.exe"
+                start_info.FileName = tesseract_path + "\tesseract.exe"
                 start_info.WindowStyle = ProcessWindowStyle.Hidden
-                If UCase(split_join_2(1)) = "PDF" Then
+                If UCase(file_name_parts(1)) = "PDF" Then
                     ' Tesseract adds ".txt" to the output base, so "<startup>\temp" produces
                     ' "<startup>\temp.txt", the file read below. It is a file beside the temp
                     ' folder, not inside it.
-                    start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+                    start_info.Arguments = """" & Application.StartupPath & "\temp\" & file_name_parts(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
                 Else
                     start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
                 End If
@@ -271,23 +271,23 @@ Module functions
 
                 ' Emptied first, so an OCR that fails leaves no text instead of the previous file's.
                 IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
-                Dim ocr_proces = Process.Start(start_info)
+                Dim ocr_process = Process.Start(start_info)
                 ' Blocking here ensures temp.txt is fully written before it is scanned; the form
                 ' does not respond meanwhile.
-                ocr_proces.WaitForExit()
+                ocr_process.WaitForExit()
 
                 ' Rows are tried in grid order, and the first row whose key text occurs on any OCR
                 ' line wins. A short key placed early can therefore take documents meant for a
                 ' later, more specific row. Rows with an empty key, such as the new-row
                 ' placeholder, are skipped.
-                For Each id As DataGridViewRow In Main_Form.dg_file_types.Rows
-                    If Not CStr(id.Cells(0).Value) = "" Then
+                For Each row As DataGridViewRow In Main_Form.dg_file_types.Rows
+                    If Not CStr(row.Cells(0).Value) = "" Then
                         Dim re = New StreamReader(Application.StartupPath & "\temp.txt", True)
                         string_temp = re.ReadLine()
                         While (Not string_temp Is Nothing)
 
-                            If Not InStr(string_temp, id.Cells(0).Value) = 0 Then
-                                index_file_saved_to = id.Index
+                            If Not InStr(string_temp, row.Cells(0).Value) = 0 Then
+                                index_file_saved_to = row.Index
                                 re.Close()
                                 ' The reader is closed before jumping because the save block opens
                                 ' its own reader on the same file. The jump lands inside the If
@@ -309,7 +309,7 @@ save_to_path:
                     Dim find_text As String = Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(1).Value
                     Dim find_end_text As String = ""
                     Dim find_end_with_enter As String = "NO"
-                    Dim index_2 As Integer = 0
+                    Dim find_occurrence As Integer = 0
                     If Not InStr(find_text, "[ENTER]") = 0 Then
                         Dim check_find_text_separator As String() = Split(find_text, "[ENTER]", Compare:=CompareMethod.Binary)
                         find_end_with_enter = "YES"
@@ -321,7 +321,7 @@ save_to_path:
                         find_end_text = check_find_text_separator(0)
                         ' The text after "[/]" is converted implicitly to Integer, so it must be a
                         ' whole number or the conversion throws.
-                        index_2 = check_find_text_separator(1)
+                        find_occurrence = check_find_text_separator(1)
                     End If
 
                     If find_end_text = "" Then
@@ -335,14 +335,14 @@ save_to_path:
                         ' Binary comparison makes the prefix match case-sensitive.
                         If Not InStr(string_temp, find_end_text, Compare:=CompareMethod.Binary) = 0 Then
 
-                            If index_2 = 0 Then
+                            If find_occurrence = 0 Then
                                 find_end = "YES"
                             End If
 
                             ' With "[/]n", index_line counts the earlier matching lines, and the
                             ' test passes when n equals that count minus one. So "[/]1" uses the
                             ' third line containing the prefix; in general n picks match n+2.
-                            If Not index_2 = 0 And index_2 = index_line - 1 Then
+                            If Not find_occurrence = 0 And find_occurrence = index_line - 1 Then
                                 find_end = "YES"
                             End If
                             index_line += 1
@@ -363,8 +363,8 @@ save_to_path:
                                 ' and the next one, or the end of the line. For "No. 123" and
                                 ' prefix "No." this is " 123", which becomes "123" when spaces are
                                 ' removed.
-                                Dim split_join As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
-                                string_temp = split_join(1)
+                                Dim line_parts As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
+                                string_temp = line_parts(1)
 
                                 If Main_Form.cb_without_space.SelectedItem = "ANO" Then
                                     string_temp = string_temp.Replace(" ", "")
@@ -377,11 +377,11 @@ save_to_path:
                             ' replacements chain: "ab,bc" turns "a" into "c".
                             If Main_Form.txt_change_word.Text.Length > 0 Then
                                 Dim split_change_word As String() = Split(Main_Form.txt_change_word.Text, ",", Compare:=CompareMethod.Binary)
-                                Dim index_2_1 As Integer
-                                For index_2_1 = 0 To split_change_word.Length - 1
+                                Dim index_change_word As Integer
+                                For index_change_word = 0 To split_change_word.Length - 1
 
-                                    If split_change_word(index_2_1).Length = 2 Then
-                                        string_temp = string_temp.Replace(split_change_word(index_2_1).Substring(0, 1), split_change_word(index_2_1).Substring(1, 1))
+                                    If split_change_word(index_change_word).Length = 2 Then
+                                        string_temp = string_temp.Replace(split_change_word(index_change_word).Substring(0, 1), split_change_word(index_change_word).Substring(1, 1))
                                     End If
                                 Next
                             End If
@@ -424,39 +424,39 @@ save_to_path:
         If ocr_type = "ONE" Then
             Main_Form.Cursor = Cursors.WaitCursor
 
-            Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1)) = "PDF" Then
-                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"
+            Dim file_name_parts As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
+            If UCase(file_name_parts(1)) = "PDF" Then
+                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & file_name_parts(0) & ".jpg"
             Else
                 Main_Form.pcx_preview.ImageLocation = Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString
             End If
             Main_Form.pcx_preview.SizeMode = PictureBoxSizeMode.StretchImage
 
-            Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
+            Dim tesseract_path As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
             'AND PROCESSING FROM PHASE READING TEXT
             Dim start_info = New ProcessStartInfo
-            start_info.FileName = reg_id + "\tesseract.exe"
+            start_info.FileName = tesseract_path + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            If UCase(split_join_2(1)) = "PDF" Then
-                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+            If UCase(file_name_parts(1)) = "PDF" Then
+                start_info.Arguments = """" & Application.StartupPath & "\temp\" & file_name_parts(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
                 start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             End If
             start_info.UseShellExecute = True
 
             IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
-            Dim ocr_proces = Process.Start(start_info)
+            Dim ocr_process = Process.Start(start_info)
 
-            ocr_proces.WaitForExit()
+            ocr_process.WaitForExit()
 
-            For Each id As DataGridViewRow In Main_Form.dg_file_types.Rows
-                If Not CStr(id.Cells(0).Value) = "" Then
+            For Each row As DataGridViewRow In Main_Form.dg_file_types.Rows
+                If Not CStr(row.Cells(0).Value) = "" Then
                     Dim re = New StreamReader(Application.StartupPath & "\temp.txt", True)
                     string_temp = re.ReadLine()
                     While (Not string_temp Is Nothing)
-                        If Not InStr(string_temp, id.Cells(0).Value) = 0 Then
-                            index_file_saved_to = id.Index
+                        If Not InStr(string_temp, row.Cells(0).Value) = 0 Then
+                            index_file_saved_to = row.Index
                             re.Close()
                             GoTo save_to_path2
                         End If
@@ -474,7 +474,7 @@ save_to_path2:
                 Dim find_text As String = Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(1).Value
                 Dim find_end_text As String = ""
                 Dim find_end_with_enter As String = "NO"
-                Dim index_2 As Integer = 0
+                Dim find_occurrence As Integer = 0
                 If Not InStr(find_text, "[ENTER]") = 0 Then
                     Dim check_find_text_separator As String() = Split(find_text, "[ENTER]", Compare:=CompareMethod.Binary)
                     find_end_with_enter = "YES"
@@ -484,7 +484,7 @@ save_to_path2:
                 If Not InStr(find_text, "[/]") = 0 Then
                     Dim check_find_text_separator As String() = Split(find_text, "[/]", Compare:=CompareMethod.Binary)
                     find_end_text = check_find_text_separator(0)
-                    index_2 = check_find_text_separator(1)
+                    find_occurrence = check_find_text_separator(1)
                 End If
 
                 If find_end_text = "" Then
@@ -497,11 +497,11 @@ save_to_path2:
                 While (Not string_temp Is Nothing)
                     If Not InStr(string_temp, find_end_text, Compare:=CompareMethod.Binary) = 0 Then
 
-                        If index_2 = 0 Then
+                        If find_occurrence = 0 Then
                             find_end = "YES"
                         End If
 
-                        If Not index_2 = 0 And index_2 = index_line - 1 Then
+                        If Not find_occurrence = 0 And find_occurrence = index_line - 1 Then
                             find_end = "YES"
                         End If
                         index_line += 1
@@ -514,8 +514,8 @@ save_to_path2:
                                 string_temp = string_temp.Replace(" ", "")
                             End If
                         Else
-                            Dim split_join As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
-                            string_temp = split_join(1)
+                            Dim line_parts As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
+                            string_temp = line_parts(1)
                             If Main_Form.cb_without_space.SelectedItem = "ANO" Then
                                 string_temp = string_temp.Replace(" ", "")
                             End If
@@ -523,11 +523,11 @@ save_to_path2:
 
                         If Main_Form.txt_change_word.Text.Length > 0 Then
                             Dim split_change_word As String() = Split(Main_Form.txt_change_word.Text, ",", Compare:=CompareMethod.Binary)
-                            Dim index_2_1 As Integer
-                            For index_2_1 = 0 To split_change_word.Length - 1
+                            Dim index_change_word As Integer
+                            For index_change_word = 0 To split_change_word.Length - 1
 
-                                If split_change_word(index_2_1).Length = 2 Then
-                                    string_temp = string_temp.Replace(split_change_word(index_2_1).Substring(0, 1), split_change_word(index_2_1).Substring(1, 1))
+                                If split_change_word(index_change_word).Length = 2 Then
+                                    string_temp = string_temp.Replace(split_change_word(index_change_word).Substring(0, 1), split_change_word(index_change_word).Substring(1, 1))
                                 End If
                             Next
                         End If
@@ -558,41 +558,41 @@ save_to_path2:
         If ocr_type = "OCR" Then
             Main_Form.Cursor = Cursors.WaitCursor
 
-            Dim split_join_2 As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
-            If UCase(split_join_2(1)) = "PDF" Then
-                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"
+            Dim file_name_parts As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
+            If UCase(file_name_parts(1)) = "PDF" Then
+                Main_Form.pcx_preview.ImageLocation = Application.StartupPath & "\temp\" & file_name_parts(0) & ".jpg"
             Else
                 Main_Form.pcx_preview.ImageLocation = Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString
             End If
             Main_Form.pcx_preview.SizeMode = PictureBoxSizeMode.StretchImage
 
 
-            Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
+            Dim tesseract_path As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
 
             'ONLY OCR FOR VIEWING TEXT
 
             Dim start_info = New ProcessStartInfo
-            start_info.FileName = reg_id + "\tesseract.exe"
+            start_info.FileName = tesseract_path + "\tesseract.exe"
             start_info.WindowStyle = ProcessWindowStyle.Hidden
-            If UCase(split_join_2(1)) = "PDF" Then
-                start_info.Arguments = """" & Application.StartupPath & "\temp\" & split_join_2(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
+            If UCase(file_name_parts(1)) = "PDF" Then
+                start_info.Arguments = """" & Application.StartupPath & "\temp\" & file_name_parts(0) & ".jpg"" """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             Else
                 start_info.Arguments = """" & Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString & """ """ & Application.StartupPath & "\temp"" " & "-l " & tesseract_language(Main_Form.cb_selected_language.SelectedItem.ToString)
             End If
             start_info.UseShellExecute = True
             IO.File.WriteAllText(Application.StartupPath & "\temp.txt", "")
-            Dim ocr_proces = Process.Start(start_info)
+            Dim ocr_process = Process.Start(start_info)
 
-            ocr_proces.WaitForExit()
+            ocr_process.WaitForExit()
 
             ' Opens temp.txt with the shell's default program; the wait keeps the form blocked
             ' until that program exits.
             start_info.FileName = """" & Application.StartupPath & "\temp.txt"""
             start_info.WindowStyle = ProcessWindowStyle.Normal
             start_info.UseShellExecute = True
-            ocr_proces = Process.Start(start_info)
+            ocr_process = Process.Start(start_info)
 
-            ocr_proces.WaitForExit()
+            ocr_process.WaitForExit()
 
         End If
 
@@ -655,14 +655,14 @@ save_to_path2:
         check_languages = False
         Main_Form.cb_default_language.Items.Clear()
         Main_Form.cb_selected_language.Items.Clear()
-        Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
-        Dim dir_tessdata As New DirectoryInfo(reg_id + "\tessdata")
-        Dim list_dir_tesdata() As System.IO.FileInfo
-        list_dir_tesdata = dir_tessdata.GetFiles()
+        Dim tesseract_path As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Tesseract-OCR", "Path", Nothing)
+        Dim dir_tessdata As New DirectoryInfo(tesseract_path + "\tessdata")
+        Dim tessdata_files() As System.IO.FileInfo
+        tessdata_files = dir_tessdata.GetFiles()
 
         Dim language_file As FileInfo
 
-        For Each language_file In list_dir_tesdata
+        For Each language_file In tessdata_files
             If Not InStr(language_file.Name, ".traineddata") = 0 Then
 
                 ' InStr is one-based, so subtracting one gives the code length: "ces.traineddata"
@@ -717,24 +717,24 @@ save_to_path2:
     ''' <param name="name">Name of temp file</param>
     Function pdf_to_image(ByVal file As String, ByVal name As String) As Boolean
 
-        Dim reg_id As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\GPL Ghostscript\9.14", "GS_DLL", Nothing)
+        Dim ghostscript_dll As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\GPL Ghostscript\9.14", "GS_DLL", Nothing)
 
-        Dim info_ser As New System.Diagnostics.ProcessStartInfo
+        Dim start_info As New System.Diagnostics.ProcessStartInfo
 
         ' The console executable is expected in the same folder as the DLL named in GS_DLL;
         ' removing the DLL name leaves that folder path with its trailing backslash.
-        info_ser.FileName = reg_id.Replace("gsdll32.dll", "") + "gswin32c.exe"
-        info_ser.WindowStyle = ProcessWindowStyle.Hidden
+        start_info.FileName = ghostscript_dll.Replace("gsdll32.dll", "") + "gswin32c.exe"
+        start_info.WindowStyle = ProcessWindowStyle.Hidden
         ' Pages are rendered as JPEG at 250 dpi and quality 100 into temp\<name>.jpg, where name
         ' is the file name before its last dot. file_processing builds the same path from the
         ' list entry.
-        info_ser.Arguments = " -dNOPAUSE -sDEVICE=jpeg -sOutputFile=""" & Application.StartupPath & "\temp\" & name & ".jpg"" -dJPEGQ=100 -r250 -q " & """" & Main_Form.txt_source_folder.Text & "\" & file & """ -c quit"
-        info_ser.UseShellExecute = True
+        start_info.Arguments = " -dNOPAUSE -sDEVICE=jpeg -sOutputFile=""" & Application.StartupPath & "\temp\" & name & ".jpg"" -dJPEGQ=100 -r250 -q " & """" & Main_Form.txt_source_folder.Text & "\" & file & """ -c quit"
+        start_info.UseShellExecute = True
 
-        Dim ghost_precess = System.Diagnostics.Process.Start(info_ser)
+        Dim ghostscript_process = System.Diagnostics.Process.Start(start_info)
 
         ' Waiting ensures the JPEG exists before OCR or preview uses it.
-        ghost_precess.WaitForExit()
+        ghostscript_process.WaitForExit()
 
     End Function
 
