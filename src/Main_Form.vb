@@ -79,7 +79,7 @@ Public Class Main_Form
 
 
         '---------------SETTING DIRECTORY/PATH $ PICTURE----------------------
-        If UCase(file_name_parts(1)) = "PDF" Then  '    'If convered from PDF 
+        If UCase(file_name_parts(1)) = "PDF" Then  ' If converted from PDF
 
             ' The type is the text after the last dot. A PDF is previewed through its JPG in the
             ' temp folder, e.g. "scan.pdf" shows temp\scan.jpg.
@@ -163,9 +163,9 @@ Public Class Main_Form
 
     Private Sub dg_file_types_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg_file_types.CellContentClick
 
-        ' Column 2 is the read-only button column for the target folder, so its path is set only
-        ' through this dialog.
-        If (e.ColumnIndex = 2) Then
+        ' The target folder is a read-only button column, so its path is set only through this
+        ' dialog.
+        If (e.ColumnIndex = dg_target_folder.Index) Then
 
             FolderBrowserDialog1.Description = "Vyberte Zdrojovou Složku"
 

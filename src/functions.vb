@@ -303,8 +303,8 @@ Module functions
                 'FROM DATA GRID VIEW IDENTIFY
                 If Not index_file_saved_to = -1 Then
 save_to_path:
-                    ' Cell 1 holds the prefix that comes before the value. "prefix[ENTER]" takes
-                    ' the whole next line, "prefix[/]n" picks a later occurrence, and plain text
+                    ' Cell 1 holds the searched text that comes before the value. "text[ENTER]" takes
+                    ' the whole next line, "text[/]n" picks a later occurrence, and plain text
                     ' takes the rest of the same line.
                     Dim find_text As String = Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(1).Value
                     Dim find_end_text As String = ""
@@ -332,7 +332,7 @@ save_to_path:
                     string_temp = re.ReadLine()
                     Dim index_line As Integer = 0
                     While (Not string_temp Is Nothing)
-                        ' Binary comparison makes the prefix match case-sensitive.
+                        ' Binary comparison makes the searched text match case-sensitive.
                         If Not InStr(string_temp, find_end_text, Compare:=CompareMethod.Binary) = 0 Then
 
                             If find_occurrence = 0 Then
@@ -341,7 +341,7 @@ save_to_path:
 
                             ' With "[/]n", index_line counts the earlier matching lines, and the
                             ' test passes when n equals that count minus one. So "[/]1" uses the
-                            ' third line containing the prefix; in general n picks match n+2.
+                            ' third line containing the searched text; in general n picks match n+2.
                             If Not find_occurrence = 0 And find_occurrence = index_line - 1 Then
                                 find_end = "YES"
                             End If
@@ -359,10 +359,10 @@ save_to_path:
                                     string_temp = string_temp.Replace(" ", "")
                                 End If
                             Else
-                                ' The value is the text between the first occurrence of the prefix
-                                ' and the next one, or the end of the line. For "No. 123" and
-                                ' prefix "No." this is " 123", which becomes "123" when spaces are
-                                ' removed.
+                                ' The value is the text between the first occurrence of the searched
+                                ' text and the next one, or the end of the line. For "No. 123" and
+                                ' searched text "No." this is " 123", which becomes "123" when
+                                ' spaces are removed.
                                 Dim line_parts As String() = Split(string_temp, find_end_text, Compare:=CompareMethod.Binary)
                                 string_temp = line_parts(1)
 
