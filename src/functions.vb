@@ -390,9 +390,8 @@ save_to_path:
                             ' cleaned value and the source extension. Folder "Inv", prefix "INV_",
                             ' value "123" and "pdf" give "Inv\INV_123.pdf". An existing file with
                             ' that name is overwritten.
-                            Dim file_type As String() = fn_split_file_name(Main_Form.lst_source_files.Items(index).ToString)
                             'MOVE FILE
-                            fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_type(1))
+                            fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.Items(index).ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_name_parts(1))
 
                             'IF SELECTED DELETE FILE IF IS IDENTIFIED
                             If Main_Form.cb_delete_transfered_files.Checked = True Then
@@ -532,9 +531,8 @@ save_to_path2:
                             Next
                         End If
 
-                        Dim file_type As String() = fn_split_file_name(Main_Form.lst_source_files.SelectedItem.ToString)
                         'MOVE FILE
-                        fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_type(1))
+                        fn_copy_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString, Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(2).Value + "\" + Main_Form.dg_file_types.Rows(index_file_saved_to).Cells(3).Value + fn_file_name_part(string_temp) + "." + file_name_parts(1))
                         'IF SELECTED DELETE FILE IF IS IDENTIFIED
                         If Main_Form.cb_delete_transfered_files.Checked = True Then
                             fn_delete_file(Main_Form.txt_source_folder.Text & "\" & Main_Form.lst_source_files.SelectedItem.ToString)
